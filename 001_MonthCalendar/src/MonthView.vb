@@ -336,6 +336,7 @@ Public Class MonthView
         Dim day_no As Integer = 0
         For i As Integer = 1 To calendar_row
             For j As Integer = 1 To calendar_col
+                Acht_ten_FGdate = New DayItem
                 Acht_ten_FGdate.Day = DateAdd(DateInterval.Day, day_no, month_start)
                 Acht_ten_FGdate.x = CInt(Me.Width / calendar_col) * (j - 1)
                 If i = cal_nl_row Then

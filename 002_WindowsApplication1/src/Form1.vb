@@ -21,6 +21,7 @@ Public Class Form1
         er.EventColor = Color.Red
         MonthView1.EventList.Add(er)
 
+        er = New MonthCalendar.EventItem
         er.Subject = "Test2"
         er.Tag = "Test2"
         er.Start = "27.03.2007 02:00"
@@ -29,6 +30,7 @@ Public Class Form1
         er.EventColor = Color.Blue
         MonthView1.EventList.Add(er)
 
+        er = New MonthCalendar.EventItem
         er.Subject = "Test4"
         er.Tag = "Test4"
         er.Start = "29.03.2007 04:30"

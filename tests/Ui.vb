@@ -11,7 +11,6 @@ Module Ui
 
     Sub UseGerman()
         Threading.Thread.CurrentThread.CurrentCulture = New CultureInfo("de-DE")
-        Threading.Thread.CurrentThread.CurrentUICulture = New CultureInfo("de-DE")
     End Sub
 
     Function ShowView(ByVal day As Date) As MonthCalendar.MonthView

@@ -58,6 +58,15 @@ Public Class MonthViewTests
         Dim free = CellOf(view, New Date(2007, 3, 30))
         MouseAt(view, free.x + 5, free.height - 5, click:=False)
         Assert.False(view.isEventSelect)
+
+        For Each subject In {"A", "B", "C"}
+            view.EventList.Add(New MonthCalendar.EventItem With {.Subject = subject, .Start = New Date(2007, 3, 27), .Finish = New Date(2007, 3, 27), .EventColor = Color.Blue})
+        Next
+        view.DrawEvents()
+        Dim busy = CellOf(view, New Date(2007, 3, 27))
+        Dim bars = view.EventSelList.Where(Function(box) box.x >= busy.x And box.x <= busy.width)
+        Assert.Equal(2, bars.Count())
+        Assert.All(bars, Sub(box) Assert.InRange(box.height, busy.y, busy.height))
     End Sub
 
 End Class

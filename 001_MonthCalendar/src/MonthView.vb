@@ -249,6 +249,7 @@ Public Class MonthView
 
         lgBrush = New System.Drawing.Drawing2D.LinearGradientBrush(myRectangle, BackgroundColor1, BackgroundColor2, Drawing2D.LinearGradientMode.Vertical)
         e.Graphics.FillRectangle(lgBrush, myRectangle)
+        lgBrush.Dispose()
     End Sub
 
     Private Sub DrawHeader(ByVal e As System.Windows.Forms.PaintEventArgs)
@@ -263,6 +264,7 @@ Public Class MonthView
 
         lgBrush = New System.Drawing.Drawing2D.LinearGradientBrush(myRectangle, HeadColor1, HeadColor2, Drawing2D.LinearGradientMode.Vertical)
         e.Graphics.FillRectangle(lgBrush, myRectangle)
+        lgBrush.Dispose()
         '#####################################################
     End Sub
 
@@ -361,6 +363,7 @@ Public Class MonthView
                     Dim lgBrush As System.Drawing.Drawing2D.LinearGradientBrush
                     lgBrush = New System.Drawing.Drawing2D.LinearGradientBrush(myRectangle, BasePasiveColor1, BasePasiveColor2, Drawing2D.LinearGradientMode.Vertical)
                     e.Graphics.FillRectangle(lgBrush, myRectangle)
+                    lgBrush.Dispose()
                     Acht_ten_FGdate.bInMonth = False
 
                 Else
@@ -389,6 +392,7 @@ Public Class MonthView
                     If DrawItem.Day.ToShortDateString = DateAdd(DateInterval.Day, day_no, month_start).ToShortDateString Then
                         lgBrushHeuteKalandarTag = New System.Drawing.Drawing2D.LinearGradientBrush(HeuteRec, ActualColor1, ActualColor2, Drawing2D.LinearGradientMode.Vertical)
                         e.Graphics.FillRectangle(lgBrushHeuteKalandarTag, HeuteRec)
+                        lgBrushHeuteKalandarTag.Dispose()
                     End If
 
                     ' Painted after the selected-day marker, so when the selected day is today the
@@ -397,6 +401,7 @@ Public Class MonthView
                         Dim lgBrushHeute As System.Drawing.Drawing2D.LinearGradientBrush
                         lgBrushHeute = New System.Drawing.Drawing2D.LinearGradientBrush(HeuteRec, HeuteColor1, HeuteColor2, Drawing2D.LinearGradientMode.Vertical)
                         e.Graphics.FillRectangle(lgBrushHeute, HeuteRec)
+                        lgBrushHeute.Dispose()
                     End If
                 End If
 
@@ -425,9 +430,10 @@ Public Class MonthView
                         stext = myevent.Duration.ToShortTimeString & " " & Strings.Left(myevent.Subject, 6) & "..."
                         intTmpEventCount = intTmpEventCount + 1
 
-                        ' Bars follow EventList order, and once this check fails Exit For drops
+                        ' Bars follow EventList order, and once the next bar's bottom (15 pixels a
+                        ' bar below the cell top) would pass the cell's height, Exit For drops
                         ' this event and all later ones for the day.
-                        If Acht_ten_FGdate.height > 17 + 17 * (intTmpEventCount + 1) Then
+                        If Acht_ten_FGdate.height - Acht_ten_FGdate.y >= 15 * (intTmpEventCount + 1) Then
 
                             'MarkerRect
                             Dim ERec As New Rectangle
@@ -450,6 +456,7 @@ Public Class MonthView
                             Dim lgBrushEventKalandarTag As System.Drawing.Drawing2D.LinearGradientBrush
                             lgBrushEventKalandarTag = New System.Drawing.Drawing2D.LinearGradientBrush(ERec, Color.White, myevent.EventColor, Drawing2D.LinearGradientMode.Vertical)
                             e.Graphics.FillRectangle(lgBrushEventKalandarTag, ERec)
+                            lgBrushEventKalandarTag.Dispose()
 
                             'Event Draw!
                             If i = cal_nl_row Then
@@ -486,6 +493,7 @@ Public Class MonthView
         Next
 
         e.Graphics.DrawLine(Drawing.Pens.Black, 0, 20, Me.Width, 20)
+        fntText.Dispose()
 
 
     End Sub

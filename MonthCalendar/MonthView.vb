@@ -272,11 +272,11 @@ Public Class MonthView
     Private Sub MonthView_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         Dim month_start As Date
 
-        Dim Acht_ten_FGdate As New DayItem
+        Dim CellItem As DayItem
 
 
-        Dim calendar_row, calendar_col, cal_nl_row As Integer
-        Dim vf_date, hf_date As Date
+        Dim calendar_row, calendar_col, cal_first_row As Integer
+        Dim month_first_day, month_last_day As Date
 
 
         Dim intTmpEventCount As Integer
@@ -303,7 +303,7 @@ Public Class MonthView
         'gmake Koordinaten!
         calendar_col = 7
         calendar_row = 6
-        cal_nl_row = 1
+        cal_first_row = 1
 
 
         spacestart = 2
@@ -323,39 +323,39 @@ Public Class MonthView
         '############Draw###################
         month_start = DateSerial(Year(ActDay), Month(ActDay), 1)
 
-        vf_date = month_start
+        month_first_day = month_start
 
         ' Day 0 of the next month is the last day of this one. For December, month 13 rolls into
         ' January of the next year and day 0 steps back to the 31st.
-        hf_date = DateSerial(Year(ActDay), Month(ActDay) + 1, 0)
+        month_last_day = DateSerial(Year(ActDay), Month(ActDay) + 1, 0)
 
         ' Steps back to the first day of the week holding the 1st, so the 42-cell grid starts
         ' there. Weekday counts from the system's first day: if the 1st is the third day of the
         ' week it returns 3, and the grid starts 2 days earlier.
-        month_start = DateAdd(DateInterval.Day, (Weekday(vf_date, FirstDayOfWeek.System) - 1) * -1, month_start)
+        month_start = DateAdd(DateInterval.Day, (Weekday(month_first_day, FirstDayOfWeek.System) - 1) * -1, month_start)
 
         '#################Set Rectangle##########################
         Dim day_no As Integer = 0
         For i As Integer = 1 To calendar_row
             For j As Integer = 1 To calendar_col
-                Acht_ten_FGdate = New DayItem
-                Acht_ten_FGdate.Day = DateAdd(DateInterval.Day, day_no, month_start)
-                Acht_ten_FGdate.x = CInt(Me.Width / calendar_col) * (j - 1)
-                If i = cal_nl_row Then
-                    Acht_ten_FGdate.y = 20
+                CellItem = New DayItem
+                CellItem.Day = DateAdd(DateInterval.Day, day_no, month_start)
+                CellItem.x = CInt(Me.Width / calendar_col) * (j - 1)
+                If i = cal_first_row Then
+                    CellItem.y = 20
                 Else
-                    Acht_ten_FGdate.y = CInt((Me.Height - 20) / calendar_row) * (i - 1) + 20
+                    CellItem.y = CInt((Me.Height - 20) / calendar_row) * (i - 1) + 20
                 End If
                 ' As in EventSelItem, width and height store the right and bottom edges of the
                 ' cell, which is what the MouseMove hit test expects.
-                Acht_ten_FGdate.width = CInt(Me.Width / calendar_col) * j
-                Acht_ten_FGdate.height = CInt((Me.Height - 20) / calendar_row) * i + 20
+                CellItem.width = CInt(Me.Width / calendar_col) * j
+                CellItem.height = CInt((Me.Height - 20) / calendar_row) * i + 20
 
-                If vf_date > Acht_ten_FGdate.Day Or Acht_ten_FGdate.Day > hf_date Then
+                If month_first_day > CellItem.Day Or CellItem.Day > month_last_day Then
 
 
-                    myRectangle.X = Acht_ten_FGdate.x
-                    myRectangle.Y = Acht_ten_FGdate.y
+                    myRectangle.X = CellItem.x
+                    myRectangle.Y = CellItem.y
 
                     myRectangle.Height = CInt(Me.Height / calendar_row) - 4
                     myRectangle.Width = CInt(Me.Width / calendar_col)
@@ -364,14 +364,14 @@ Public Class MonthView
                     lgBrush = New System.Drawing.Drawing2D.LinearGradientBrush(myRectangle, BasePasiveColor1, BasePasiveColor2, Drawing2D.LinearGradientMode.Vertical)
                     e.Graphics.FillRectangle(lgBrush, myRectangle)
                     lgBrush.Dispose()
-                    Acht_ten_FGdate.bInMonth = False
+                    CellItem.bInMonth = False
 
                 Else
-                    Acht_ten_FGdate.bInMonth = True
+                    CellItem.bInMonth = True
                 End If
 
 
-                DayList.Add(Acht_ten_FGdate)
+                DayList.Add(CellItem)
 
                 'Hintergrund für Heute Drawen
                 Dim HeuteRec As New Rectangle
@@ -379,7 +379,7 @@ Public Class MonthView
                 If DrawItem.Day.ToShortDateString = DateAdd(DateInterval.Day, day_no, month_start).ToShortDateString Or DateAdd(DateInterval.Day, day_no, month_start).ToShortDateString = Now.ToShortDateString Then
 
                     HeuteRec.X = CInt(Me.Width / calendar_col) * (j - 1)
-                    If i = cal_nl_row Then
+                    If i = cal_first_row Then
                         HeuteRec.Y = 20
                     Else
                         HeuteRec.Y = CInt((Me.Height - 20) / calendar_row) * (i - 1) + 20
@@ -388,11 +388,11 @@ Public Class MonthView
                     HeuteRec.Height = 15 ' Abstand und Marker für Heute!
 
                     'Draw Event Marker
-                    Dim lgBrushHeuteKalandarTag As System.Drawing.Drawing2D.LinearGradientBrush
+                    Dim lgBrushActualKalenderTag As System.Drawing.Drawing2D.LinearGradientBrush
                     If DrawItem.Day.ToShortDateString = DateAdd(DateInterval.Day, day_no, month_start).ToShortDateString Then
-                        lgBrushHeuteKalandarTag = New System.Drawing.Drawing2D.LinearGradientBrush(HeuteRec, ActualColor1, ActualColor2, Drawing2D.LinearGradientMode.Vertical)
-                        e.Graphics.FillRectangle(lgBrushHeuteKalandarTag, HeuteRec)
-                        lgBrushHeuteKalandarTag.Dispose()
+                        lgBrushActualKalenderTag = New System.Drawing.Drawing2D.LinearGradientBrush(HeuteRec, ActualColor1, ActualColor2, Drawing2D.LinearGradientMode.Vertical)
+                        e.Graphics.FillRectangle(lgBrushActualKalenderTag, HeuteRec)
+                        lgBrushActualKalenderTag.Dispose()
                     End If
 
                     ' Painted after the selected-day marker, so when the selected day is today the
@@ -408,7 +408,7 @@ Public Class MonthView
                 '#####Heute
 
 
-                If i = cal_nl_row Then
+                If i = cal_first_row Then
                     ' Shows only the first five characters of the culture's short date, e.g.
                     ' "dd.MM" for a "dd.MM.yyyy" format.
                     e.Graphics.DrawString(Strings.Left(DateAdd(DateInterval.Day, day_no, month_start).ToShortDateString, day_format_len), fntText, Brushes.Black, CInt(Me.Width / calendar_col) * (j - 1) + 2, 22)
@@ -433,13 +433,13 @@ Public Class MonthView
                         ' Bars follow EventList order, and once the next bar's bottom (15 pixels a
                         ' bar below the cell top) would pass the cell's height, Exit For drops
                         ' this event and all later ones for the day.
-                        If Acht_ten_FGdate.height - Acht_ten_FGdate.y >= 15 * (intTmpEventCount + 1) Then
+                        If CellItem.height - CellItem.y >= 15 * (intTmpEventCount + 1) Then
 
                             'MarkerRect
                             Dim ERec As New Rectangle
                             ERec.X = CInt(Me.Width / calendar_col) * (j - 1) + spacestart
 
-                            If i = cal_nl_row Then
+                            If i = cal_first_row Then
                                 ' Bars step 15 pixels down, the first one 17 pixels below the cell
                                 ' top, just under the 15 pixel date strip: 20 + 15 * 1 + 2 = 37.
                                 ERec.Y = 20 + 15 * intTmpEventCount + 2
@@ -453,13 +453,13 @@ Public Class MonthView
 
                             'Taggen
                             Dim MyERSelItem As New EventSelItem
-                            Dim lgBrushEventKalandarTag As System.Drawing.Drawing2D.LinearGradientBrush
-                            lgBrushEventKalandarTag = New System.Drawing.Drawing2D.LinearGradientBrush(ERec, Color.White, myevent.EventColor, Drawing2D.LinearGradientMode.Vertical)
-                            e.Graphics.FillRectangle(lgBrushEventKalandarTag, ERec)
-                            lgBrushEventKalandarTag.Dispose()
+                            Dim lgBrushEventKalenderTag As System.Drawing.Drawing2D.LinearGradientBrush
+                            lgBrushEventKalenderTag = New System.Drawing.Drawing2D.LinearGradientBrush(ERec, Color.White, myevent.EventColor, Drawing2D.LinearGradientMode.Vertical)
+                            e.Graphics.FillRectangle(lgBrushEventKalenderTag, ERec)
+                            lgBrushEventKalenderTag.Dispose()
 
                             'Event Draw!
-                            If i = cal_nl_row Then
+                            If i = cal_first_row Then
                                 e.Graphics.DrawString(stext, fntText, Brushes.Black, CInt(Me.Width / calendar_col) * (j - 1) + 2, (20 + 15 * intTmpEventCount + 2))
                             Else
                                 e.Graphics.DrawString(stext, fntText, Brushes.Black, ERec.X + 2, ERec.Y + 2)

@@ -233,8 +233,6 @@ Public Class MonthView
         ' A resize repaints the whole control, which also rebuilds the hit lists for the new size.
         Me.ResizeRedraw = True
 
-        Dim dTmpDayItem As New DayItem  'Event löschen!
-
     End Sub
 
     Private Sub DrawKalenderFläche(ByVal e As System.Windows.Forms.PaintEventArgs)
@@ -291,7 +289,6 @@ Public Class MonthView
 
 
         'EventMarker löschen!     
-        Dim blankEventSelItem As New EventSelItem
         ' Both hit lists are rebuilt on every paint, so MouseMove always tests against the layout
         ' of the last paint.
         DayList.Clear()
@@ -487,8 +484,8 @@ Public Class MonthView
             e.Graphics.DrawLine(Drawing.Pens.Black, CInt(Me.Width / calendar_col) * i, 0, CInt(Me.Width / calendar_col) * i, Me.Height)
         Next
 
-        ' Five lines separate the six rows, and the next line closes off the header.
-        For i As Integer = 1 To 5
+        ' Lines between the rows, and the next line closes off the header.
+        For i As Integer = 1 To calendar_row - 1
             e.Graphics.DrawLine(Drawing.Pens.Black, 0, CInt((Me.Height - 20) / calendar_row) * i + 20, Me.Width, CInt((Me.Height - 20) / calendar_row) * i + 20)
         Next
 
